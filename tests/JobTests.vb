@@ -11,26 +11,34 @@ Imports Xunit
 Public Class JobTests
 
     ''' <summary>
-    ''' My.Forms keeps one default instance for each thread, so each test gets a new Form1.
+    ''' My.Forms and My.Application keep one instance for each thread, so each test gets a new Form1.
     ''' </summary>
-    Private Shared Sub WithForm(ByVal body As Action(Of PRNCSV2BB.Form1))
+    Private Shared Sub OnOwnThread(ByVal body As Action)
         Dim failure As Exception = Nothing
         Dim uiThread As New Thread(
             Sub()
-                Dim form As PRNCSV2BB.Form1 = PRNCSV2BB.My.MyProject.Forms.Form1
                 Try
-                    form.Show()
-                    body(form)
+                    body()
                 Catch ex As Exception
                     failure = ex
-                Finally
-                    form.Close()
                 End Try
             End Sub)
         uiThread.SetApartmentState(ApartmentState.STA)
         uiThread.Start()
         uiThread.Join()
         If failure IsNot Nothing Then ExceptionDispatchInfo.Capture(failure).Throw()
+    End Sub
+
+    Private Shared Sub WithForm(ByVal body As Action(Of PRNCSV2BB.Form1))
+        OnOwnThread(Sub()
+                        Dim form As PRNCSV2BB.Form1 = PRNCSV2BB.My.MyProject.Forms.Form1
+                        form.Show()
+                        Try
+                            body(form)
+                        Finally
+                            form.Close()
+                        End Try
+                    End Sub)
     End Sub
 
     ''' <summary>
@@ -72,10 +80,22 @@ Public Class JobTests
 
     <Fact>
     Public Sub MainWindowOpensWithItsColumns()
-        WithForm(Sub(form)
-                     Dim headers = form.ListView1.Columns.Cast(Of ColumnHeader)().Select(Function(c) c.Text.Trim())
-                     Assert.Equal({"Nr:", "PrinterShare", "Description"}, headers)
-                 End Sub)
+        OnOwnThread(Sub()
+                        Dim mainForm As PRNCSV2BB.Form1 = Nothing
+                        Dim isDefaultInstance As Boolean
+                        Dim timer As New System.Windows.Forms.Timer With {.Interval = 100}
+                        AddHandler timer.Tick,
+                            Sub()
+                                timer.Stop()
+                                mainForm = Application.OpenForms.OfType(Of PRNCSV2BB.Form1)().Single()
+                                isDefaultInstance = mainForm Is PRNCSV2BB.My.MyProject.Forms.Form1
+                                mainForm.Close()
+                            End Sub
+                        timer.Start()
+                        PRNCSV2BB.My.MyProject.Application.Run(New String() {})
+                        Assert.True(isDefaultInstance)
+                        Assert.Equal({"Nr:", "PrinterShare", "Description"}, mainForm.ListView1.Columns.Cast(Of ColumnHeader)().Select(Function(c) c.Text.Trim()))
+                    End Sub)
     End Sub
 
     <Fact>

@@ -88,50 +88,54 @@ Module modCreateBB
         End With
 
         Dim xw As New System.Xml.XmlTextWriter(path, Nothing)
-        With xw
-            .Formatting = Xml.Formatting.Indented
-            .WriteStartDocument(False)
-            .WriteComment("RES PowerFuse Building Block")
-            .WriteComment("Created by " & Environment.UserDomainName & "\" & Environment.UserName & " on " & CStr(Date.Now))
-            .WriteComment("Copyright (C) 1998-2008 RES Software, All rights reserved, patents pending.")
-            .WriteStartElement("respowerfuse")
-            .WriteElementString("version", "8.0.3.0")
-            .WriteStartElement("buildingblock")
-            .WriteStartElement("powerlaunch")
+        Try
+            With xw
+                .Formatting = Xml.Formatting.Indented
+                .WriteStartDocument(False)
+                .WriteComment("RES PowerFuse Building Block")
+                .WriteComment("Created by " & Environment.UserDomainName & "\" & Environment.UserName & " on " & CStr(Date.Now))
+                .WriteComment("Copyright (C) 1998-2008 RES Software, All rights reserved, patents pending.")
+                .WriteStartElement("respowerfuse")
+                .WriteElementString("version", "8.0.3.0")
+                .WriteStartElement("buildingblock")
+                .WriteStartElement("powerlaunch")
 
-            ' i only counts the passes; iCnt is the zero-based row index.
-            For i = 1 To Form1.ListView1.Items.Count
-                If Form1.ListView1.Items(iCnt).Checked = True Then
-                    .WriteStartElement("printermapping")
-                    ' Sub-item 1 is the UNC path and sub-item 2 is the description, as the import
-                    ' and query fill them. Each checked row needs at least three sub-items.
-                    .WriteElementString("printer", Form1.ListView1.Items(iCnt).SubItems(1).Text)
-                    .WriteElementString("backupprinter", "")
-                    .WriteElementString("default", def)
-                    .WriteElementString("fastconnect", fastconnect)
-                    .WriteElementString("failover", failovr)
-                    .WriteElementString("printerpreference", userpref)
-                    .WriteElementString("waitfortask", waitfortask)
-                    .WriteElementString("description", Form1.ListView1.Items(iCnt).SubItems(2).Text)
-                    .WriteElementString("state", conState1)
-                    .WriteStartElement("accesscontrol")
-                    .WriteStartElement("access")
-                    .WriteElementString("type", "Global")
-                    .WriteEndElement()
-                    .WriteEndElement()
-                    .WriteElementString("enabled", printerstate)
-                    .WriteEndElement()
-                End If
-                iCnt += 1
-            Next
+                ' i only counts the passes; iCnt is the zero-based row index.
+                For i = 1 To Form1.ListView1.Items.Count
+                    If Form1.ListView1.Items(iCnt).Checked = True Then
+                        .WriteStartElement("printermapping")
+                        ' Sub-item 1 is the UNC path and sub-item 2 is the description, as the import
+                        ' and query fill them. A row without a description writes an empty one.
+                        .WriteElementString("printer", Form1.ListView1.Items(iCnt).SubItems(1).Text)
+                        .WriteElementString("backupprinter", "")
+                        .WriteElementString("default", def)
+                        .WriteElementString("fastconnect", fastconnect)
+                        .WriteElementString("failover", failovr)
+                        .WriteElementString("printerpreference", userpref)
+                        .WriteElementString("waitfortask", waitfortask)
+                        .WriteElementString("description", If(Form1.ListView1.Items(iCnt).SubItems.Count > 2, Form1.ListView1.Items(iCnt).SubItems(2).Text, ""))
+                        .WriteElementString("state", conState1)
+                        .WriteStartElement("accesscontrol")
+                        .WriteStartElement("access")
+                        .WriteElementString("type", "Global")
+                        .WriteEndElement()
+                        .WriteEndElement()
+                        .WriteElementString("enabled", printerstate)
+                        .WriteEndElement()
+                    End If
+                    iCnt += 1
+                Next
 
-            ' These close powerlaunch, buildingblock and respowerfuse, in that order.
-            .WriteEndElement()
-            .WriteEndElement()
-            .WriteEndElement()
-            .Flush()
-            .Close()
-        End With
+                ' These close powerlaunch, buildingblock and respowerfuse, in that order.
+                .WriteEndElement()
+                .WriteEndElement()
+                .WriteEndElement()
+                .Flush()
+                .Close()
+            End With
+        Finally
+            xw.Close()
+        End Try
         xw = Nothing
 
         ret = CInt(MsgBox("Building Block created. Remove Selected items from the list?", MsgBoxStyle.YesNo))

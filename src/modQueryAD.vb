@@ -3,7 +3,7 @@ Imports System.DirectoryServices
 
 Module modQueryAD
     Public Sub QueryPrinters()
-        ' Any exception ends the listing silently. Rows added before the failure stay in the list.
+        ' Any exception ends the listing with a message. Rows added before the failure stay in the list.
         Try
             Dim DomainName As String = Environment.UserDomainName
             Dim de As DirectoryEntry
@@ -52,8 +52,8 @@ Module modQueryAD
                 sCnt = (CDbl(sCnt) + 1).ToString
                 Form1.ListView1.Items.AddRange(New System.Windows.Forms.ListViewItem() {listItem})
             Next result
-        Catch
-            ' Do nothing
+        Catch ex As Exception
+            MsgBox("An error occured: " & vbCrLf & vbCrLf & ex.Message & vbCrLf, MsgBoxStyle.Critical)
         End Try
         Console.WriteLine("=========== End of Listing =============")
     End Sub

@@ -129,9 +129,11 @@ Public Class JobTests
     <Fact>
     Public Sub CreateBuildingBlockWritesCheckedRowsWithChosenOptions()
         WithForm(Sub(form)
-                     ReadCsv(form, "\\srv01\Laser1;Laser first floor", "\\srv01\Skip;Not exported", "\\srv02\Color2;Colour second floor")
+                     ' The last line has no description.
+                     ReadCsv(form, "\\srv01\Laser1;Laser first floor", "\\srv01\Skip;Not exported", "\\srv02\Color2;Colour second floor", "\\srv03\Plain")
                      form.ListView1.Items(0).Checked = True
                      form.ListView1.Items(2).Checked = True
+                     form.ListView1.Items(3).Checked = True
                      form.chkEnabled.Checked = True
                      form.chkFastCon.Checked = True
                      form.chkFailOver.Checked = True
@@ -146,8 +148,8 @@ Public Class JobTests
                      Dim xml As New XmlDocument()
                      xml.Load(path)
                      Dim mappings = xml.SelectNodes("/respowerfuse/buildingblock/powerlaunch/printermapping").Cast(Of XmlNode)()
-                     Assert.Equal({"\\srv01\Laser1", "\\srv02\Color2"}, mappings.Select(Function(m) m("printer").InnerText))
-                     Assert.Equal({"Laser first floor", "Colour second floor"}, mappings.Select(Function(m) m("description").InnerText))
+                     Assert.Equal({"\\srv01\Laser1", "\\srv02\Color2", "\\srv03\Plain"}, mappings.Select(Function(m) m("printer").InnerText))
+                     Assert.Equal({"Laser first floor", "Colour second floor", ""}, mappings.Select(Function(m) m("description").InnerText))
                      For Each mapping In mappings
                          Assert.Equal("yes", mapping("enabled").InnerText)
                          Assert.Equal("no", mapping("default").InnerText)
@@ -188,7 +190,7 @@ Public Class JobTests
     <Fact>
     Public Sub QueryAdListsDirectoryPrinters()
         WithForm(Sub(form)
-                     form.Button3.PerformClick()
+                     Assert.Equal(0, ClickAnswering(form.Button3))
                      Assert.Equal({"1|\\srv01\Laser1|Laser printer, first floor", "2|\\prn02\Color2|Colour printer, second floor"}, Rows(form))
                  End Sub)
     End Sub

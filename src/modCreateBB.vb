@@ -6,7 +6,6 @@ Module modCreateBB
     ''' values are read from Form1 once and applied to every exported printer.
     ''' </summary>
     Public Sub CreateBB()
-        Dim ret As Integer
         Dim i As Integer = 0
         Dim iCnt As Integer = 0
         ' If the save dialog is not confirmed, the export still runs and writes to this relative
@@ -21,7 +20,6 @@ Module modCreateBB
             Exit Sub
         End If
 
-        ret = 0
         printerstate = "no"
         Dim def As String = "no"
         Dim fastconnect As String = "no"
@@ -138,9 +136,7 @@ Module modCreateBB
         End Try
         xw = Nothing
 
-        ret = CInt(MsgBox("Building Block created. Remove Selected items from the list?", MsgBoxStyle.YesNo))
-        ' 6 is the value of MsgBoxResult.Yes.
-        If ret = 6 Then
+        If MsgBox("Building Block created. Remove Selected items from the list?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
             delSelectedItems()
         End If
     End Sub

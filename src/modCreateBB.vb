@@ -13,7 +13,7 @@ Module modCreateBB
         Dim path As String = "Powerlaunch_Printers.xml"
         Dim printerstate As String
         ' Zero checked rows ends the export before any dialog opens or any file is written.
-        Dim chkd As Integer = CInt(chkSelectedItems())
+        Dim chkd As Integer = chkSelectedItems()
 
         If chkd = 0 Then
             MsgBox("No printers selected! No BuildingBlock is created", MsgBoxStyle.Information)

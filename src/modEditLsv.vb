@@ -16,17 +16,15 @@ Module modEditLsv
     End Sub
 
     ''' <summary>
-    ''' Returns the count of checked rows as Object, so callers convert it with CInt.
+    ''' Returns the count of checked rows.
     ''' </summary>
-    Public Function chkSelectedItems() As Object
+    Public Function chkSelectedItems() As Integer
         Dim i As Integer = 0
-        Dim iCnt As Integer = 0
         Dim sCnt As Integer = 0
         For i = 0 To Form1.ListView1.Items.Count - 1
-            If Form1.ListView1.Items(iCnt).Checked = True Then
+            If Form1.ListView1.Items(i).Checked = True Then
                 sCnt += 1
             End If
-            iCnt += 1
         Next
         Return sCnt
     End Function

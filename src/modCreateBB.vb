@@ -7,7 +7,6 @@ Module modCreateBB
     ''' </summary>
     Public Sub CreateBB()
         Dim i As Integer = 0
-        Dim iCnt As Integer = 0
         ' If the save dialog is not confirmed, the export still runs and writes to this relative
         ' name in the current directory.
         Dim path As String = "Powerlaunch_Printers.xml"
@@ -98,20 +97,19 @@ Module modCreateBB
                 .WriteStartElement("buildingblock")
                 .WriteStartElement("powerlaunch")
 
-                ' i only counts the passes; iCnt is the zero-based row index.
-                For i = 1 To Form1.ListView1.Items.Count
-                    If Form1.ListView1.Items(iCnt).Checked = True Then
+                For i = 0 To Form1.ListView1.Items.Count - 1
+                    If Form1.ListView1.Items(i).Checked = True Then
                         .WriteStartElement("printermapping")
                         ' Sub-item 1 is the UNC path and sub-item 2 is the description, as the import
                         ' and query fill them. A row without a description writes an empty one.
-                        .WriteElementString("printer", Form1.ListView1.Items(iCnt).SubItems(1).Text)
+                        .WriteElementString("printer", Form1.ListView1.Items(i).SubItems(1).Text)
                         .WriteElementString("backupprinter", "")
                         .WriteElementString("default", def)
                         .WriteElementString("fastconnect", fastconnect)
                         .WriteElementString("failover", failovr)
                         .WriteElementString("printerpreference", userpref)
                         .WriteElementString("waitfortask", waitfortask)
-                        .WriteElementString("description", If(Form1.ListView1.Items(iCnt).SubItems.Count > 2, Form1.ListView1.Items(iCnt).SubItems(2).Text, ""))
+                        .WriteElementString("description", If(Form1.ListView1.Items(i).SubItems.Count > 2, Form1.ListView1.Items(i).SubItems(2).Text, ""))
                         .WriteElementString("state", conState1)
                         .WriteStartElement("accesscontrol")
                         .WriteStartElement("access")
@@ -121,7 +119,6 @@ Module modCreateBB
                         .WriteElementString("enabled", printerstate)
                         .WriteEndElement()
                     End If
-                    iCnt += 1
                 Next
 
                 ' These close powerlaunch, buildingblock and respowerfuse, in that order.

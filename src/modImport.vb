@@ -35,17 +35,17 @@ Module modImport
                 ' Any of the four characters starts a new field, so a dot inside a name also
                 ' splits it. For example, "a.b" gives two sub-items.
                 Dim objArray() As String = strLine.Split(";"c, ","c, "."c, ":"c)
-                Dim i As String
-                For Each i In objArray
-                    listItem.SubItems.Add(i)
+                Dim strField As String
+                For Each strField In objArray
+                    listItem.SubItems.Add(strField)
                 Next
                 Form1.ListView1.Items.AddRange(New System.Windows.Forms.ListViewItem() {listItem})
 
                 sCnt = (CDbl(sCnt) + 1).ToString
             Loop
             objReader.Close()
-        Catch strExc As IOException
-            strErr = "An error occured: " & vbCrLf & vbCrLf & strExc.Message & vbCrLf
+        Catch ex As IOException
+            strErr = "An error occured: " & vbCrLf & vbCrLf & ex.Message & vbCrLf
             MsgBox(strErr, MsgBoxStyle.Critical)
         End Try
 

@@ -88,7 +88,7 @@ Public Class Form1
     End Sub
 
 
-    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ccbConState1.SelectedIndexChanged
+    Private Sub ccbConState1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ccbConState1.SelectedIndexChanged
 
     End Sub
 

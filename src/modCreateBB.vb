@@ -126,7 +126,6 @@ Module modCreateBB
                 .WriteEndElement()
                 .WriteEndElement()
                 .Flush()
-                .Close()
             End With
         Finally
             xw.Close()
